@@ -152,7 +152,7 @@ Public Class frmHome
 
       Try
          'First, load the property list file
-         plistfilename = System.IO.Path.Combine(path, "info.plist")
+         plistfilename = System.IO.Path.Combine(path, My.Resources.INFO_PLIST_NAME)
          If File.Exists(plistfilename) = False Then Exit Sub
          ' An empty info.plist is skipped, so the row keeps its "Unknown" columns and OrangeRed
          ' colour.
