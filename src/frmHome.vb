@@ -338,7 +338,7 @@ Public Class frmHome
             For idx As Integer = 0 To lvTemp.Items.Count - 1
                ' A ListViewItem can belong to only one ListView, so each one is cloned before it
                ' is added.
-               Dim lvSomeItem As ListViewItem = CType(lvTemp.Items.Item(idx).Clone, ListViewItem)
+               Dim lvSomeItem As ListViewItem = CopyItem(lvTemp.Items.Item(idx))
                lvBackupList.Items.Add(lvSomeItem)
             Next
          End If
