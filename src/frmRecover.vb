@@ -129,7 +129,7 @@ Public Class frmRecover
 
             ' iOS6 is recognised by an is_from_me column in the message table. If the query fails,
             ' bIOS6 stays False and the iOS5 paths are used.
-            For I As Integer = 1 To readerSQL.FieldCount
+            For I As Integer = 1 To readerSQL.FieldCount - 1
                 If readerSQL.GetName(I) = "is_from_me" Then
                     bIOS6 = True
                     Exit For
@@ -633,7 +633,7 @@ Last:
                 strAppend = CStr(ctr_LL) & vbTab
 
 
-                For fieldIndex As Integer = 1 To reader.FieldCount
+                For fieldIndex As Integer = 1 To reader.FieldCount - 1
                     'iOS6 and iOS5 have different phone number references in the message table
                     'in iOS6 it references another table called handle on whose id field the actual phone number resides
                     'So after getting its index from handle_id (for iOS6), this code fetches handle id from the handle table again, to put the exact phone number in the column
@@ -804,14 +804,12 @@ Last:
             For X = 0 To lv.Items.Count - 1
                 For Y = 0 To lv.Columns.Count - 1
                     If Y = COL_NAME Then
-                        If Not IsNothing(lv.Items(X).Tag) Then
-                            If lv.Items(X).SubItems(Y).Text <> " - " Then
-                                ' Number "Home" with Tag "+15550100" is written as "Home
-                                ' (+15550100)". A Number of " - " is written alone.
-                                fso.Write("""" & (lv.Items(X).SubItems(Y).Text + " (" + lv.Items(X).Tag.ToString() + ")").Replace("""", """""") & """,")
-                            Else
-                                fso.Write("""" & lv.Items(X).SubItems(Y).Text.Replace("""", """""") & """,")
-                            End If
+                        If Not IsNothing(lv.Items(X).Tag) AndAlso lv.Items(X).SubItems(Y).Text <> " - " Then
+                            ' Number "Home" with Tag "+15550100" is written as "Home
+                            ' (+15550100)". A Number of " - ", or one with no Tag, is written alone.
+                            fso.Write("""" & (lv.Items(X).SubItems(Y).Text + " (" + lv.Items(X).Tag.ToString() + ")").Replace("""", """""") & """,")
+                        Else
+                            fso.Write("""" & lv.Items(X).SubItems(Y).Text.Replace("""", """""") & """,")
                         End If
                     Else
                         fso.Write("""" & lv.Items(X).SubItems(Y).Text.Replace("""", """""") & """,")
@@ -844,12 +842,10 @@ Last:
             For X = 0 To lv.Items.Count - 1
                 For Y = 0 To lv.Columns.Count - 1
                     If Y = COL_NAME Then
-                        If Not IsNothing(lv.Items(X).Tag) Then
-                            If lv.Items(X).SubItems(Y).Text <> " - " Then
-                                fso.Write(lv.Items(X).SubItems(Y).Text & " (" + lv.Items(X).Tag.ToString() & ")" & vbTab)
-                            Else
-                                fso.Write(lv.Items(X).SubItems(Y).Text & vbTab)
-                            End If
+                        If Not IsNothing(lv.Items(X).Tag) AndAlso lv.Items(X).SubItems(Y).Text <> " - " Then
+                            fso.Write(lv.Items(X).SubItems(Y).Text & " (" + lv.Items(X).Tag.ToString() & ")" & vbTab)
+                        Else
+                            fso.Write(lv.Items(X).SubItems(Y).Text & vbTab)
                         End If
                     Else
                         fso.Write(lv.Items(X).SubItems(Y).Text & vbTab)
@@ -1993,7 +1989,7 @@ Last:
                     Dim LiveList As ListView
                     LiveList = CType(e.Result, ListView)
                     For ctr As Integer = 0 To LiveList.Items.Count - 1
-                        Dim clonedItem As ListViewItem = CType(LiveList.Items(ctr).Clone, ListViewItem)
+                        Dim clonedItem As ListViewItem = CopyItem(LiveList.Items(ctr))
                         clonedItem.Tag = LiveList.Items(ctr).Tag
                         lvLive.Items.Add(clonedItem)
                     Next
@@ -2136,7 +2132,7 @@ Last:
                         Dim MergedList As ListView
                         MergedList = CType(e.Result, ListView)
                         For ctr As Integer = 0 To MergedList.Items.Count - 1
-                            Dim clonedItem As ListViewItem = CType(MergedList.Items(ctr).Clone, ListViewItem)
+                            Dim clonedItem As ListViewItem = CopyItem(MergedList.Items(ctr))
                             clonedItem.Tag = MergedList.Items(ctr).Tag
                             lvAll.Items.Add(clonedItem)
                         Next
@@ -2435,7 +2431,7 @@ Last:
         Dim screensize As Rectangle = Screen.GetBounds(Me)
         If Me.Width >= (screensize.Width - frmQuickView.Width) Then
             frmQuickView.Left = screensize.Width - frmQuickView.Width
-            frmQuickView.Top = screensize.Top - frmQuickView.Height
+            frmQuickView.Top = Me.Top
             frmQuickView.BringToFront()
         End If
     End Sub
@@ -2454,7 +2450,7 @@ Last:
             CompareIndex = 1
             For ctr As Integer = 0 To DelList.Items.Count - 1
                 Dim I As Integer
-                Dim clonedItem As ListViewItem = CType(DelList.Items(ctr).Clone, ListViewItem)
+                Dim clonedItem As ListViewItem = CopyItem(DelList.Items(ctr))
                 If (bwCompare.CancellationPending) Then
                     e.Cancel = True
                 End If
@@ -2501,7 +2497,7 @@ Last:
                         DeleteList = CType(e.Result, ListView)
                         totalDeleted = DeleteList.Items.Count
                         For ctr As Integer = 0 To DeleteList.Items.Count - 1
-                            Dim clonedItem As ListViewItem = CType(DeleteList.Items(ctr).Clone, ListViewItem)
+                            Dim clonedItem As ListViewItem = CopyItem(DeleteList.Items(ctr))
                             clonedItem.Tag = DeleteList.Items(ctr).Tag
                             ' The trial build shows at most TRAIL_MSG_COUNT rows, while
                             ' totalDeleted still counts all of them for the status text.
