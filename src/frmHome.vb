@@ -98,6 +98,8 @@ Public Class frmHome
          End If
 
          For Each dir As DirectoryInfo In diarr
+            ' Esc asks the worker to stop; the folders read so far are dropped by DoWork.
+            If bwHome.CancellationPending Then Exit For
             If bwHome.IsBusy Then
                ' idx counts backups found, not folders visited. With 3 found among 12 folders this
                ' reports 25.
@@ -315,6 +317,7 @@ Public Class frmHome
       Dim strBackupPath As String = e.Argument
       If Directory.Exists(strBackupPath) = True Then
          e.Result = EnumerateExistingBackups(strBackupPath)
+         e.Cancel = bwHome.CancellationPending
       End If
    End Sub
 

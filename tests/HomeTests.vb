@@ -1,22 +1,21 @@
+Imports System.Drawing
+Imports System.Reflection
 Imports iSMSRecovery
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 Public Class HomeTests
-    Private Function Home() As frmHome
-        Return iSMSRecovery.My.MyProject.Forms.frmHome
-    End Function
+    Implements IDisposable
 
-    ''' <summary>Opens the home window as the program does and scans the given folder.</summary>
-    Private Function Scan(ByVal folder As String) As frmHome
-        Dim f As frmHome = Ui.Run(Function()
-                                      Home().Show()
-                                      Home().txtBackupFolderPath.Text = folder
-                                      Home().StartBackupProcessThread()
-                                      Return Home()
-                                  End Function)
-        Assert.True(Ui.WaitFor(Function() Not f.bwHome.IsBusy AndAlso f.Cursor Is Cursors.Default))
-        Return f
+    Public Sub Dispose() Implements IDisposable.Dispose
+        App.CloseAll()
+    End Sub
+
+    Private Const FULL_PLIST As String = "<key>Device Name</key><string>Test Phone</string><key>Serial Number</key><string>SN123</string>" &
+        "<key>Product Version</key><string>6.1.3</string><key>Last Backup Date</key><date>2013-05-01T10:00:00Z</date>"
+
+    Private Function Status(ByVal f As frmHome) As String
+        Return Ui.Run(Function() f.lblHomeStatus.Text)
     End Function
 
     <Fact>
@@ -31,7 +30,140 @@ Public Class HomeTests
                    Assert.Equal(1, f.lvBackupList.Items.Count)
                    Assert.Equal("Test Phone", f.lvBackupList.Items(0).SubItems(1).Text)
                    Assert.Equal(dir, f.lvBackupList.Items(0).Tag)
-                   f.Close()
                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ScanListsEachBackupWithItsPlistOrAsUnknownAndSkipsAnEmptyDatabase()
+        Dim root As String = NewRoot()
+        Dim full As String = NewBackup(root, "a-full", FULL_PLIST)
+        Dim bare As String = NewBackup(root, "b-bare", Nothing)
+        Dim empty As String = NewBackup(root, "c-empty", FULL_PLIST)
+        File.WriteAllText(Path.Combine(full, "sms.db"), "x")
+        File.WriteAllText(Path.Combine(bare, "sms.db"), "x")
+        File.WriteAllText(Path.Combine(empty, "sms.db"), "")
+
+        Dim f As frmHome = Scan(root)
+        Ui.Run(Sub()
+                   Dim rows = f.lvBackupList.Items.Cast(Of ListViewItem).OrderBy(Function(i) CStr(i.Tag)).ToList()
+                   Assert.Equal({full, bare}, rows.Select(Function(i) CStr(i.Tag)))
+                   Assert.Equal({"Test Phone", "SN123", "6.1.3", CDate("2013-05-01T10:00:00Z").ToString()}, rows(0).SubItems.Cast(Of ListViewItem.ListViewSubItem).Skip(1).Select(Function(s) s.Text))
+                   Assert.Equal(Color.DarkGreen, rows(0).ForeColor)
+                   Assert.Equal({"Unknown", "Unknown", "Unknown", "Unknown"}, rows(1).SubItems.Cast(Of ListViewItem.ListViewSubItem).Skip(1).Select(Function(s) s.Text))
+                   Assert.Equal(Color.OrangeRed, rows(1).ForeColor)
+                   ' Selecting the first row shows its path in the status and enables Recover.
+                   Assert.True(f.lvBackupList.Items(0).Selected)
+                   Assert.True(f.btnRecover.Enabled)
+                   Assert.Equal(CStr(f.lvBackupList.Items(0).Tag), f.lblHomeStatus.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ScanSaysWhenThePathIsMissingOrHoldsNoBackup()
+        Dim root As String = NewRoot()
+        Dim f As frmHome = Scan(Path.Combine(root, "missing"))
+        Assert.Equal("Path does not exist!", Status(f))
+
+        NewBackup(root, "no-db", FULL_PLIST)
+        Scan(root)
+        Assert.Equal("No Backup found", Status(f))
+        Assert.False(Ui.Run(Function() f.btnRecover.Enabled))
+    End Sub
+
+    <Fact>
+    Public Sub EscDuringAScanCancelsItAndKeepsTheOldRows()
+        Dim first As String = NewBackup(NewRoot(), "old", FULL_PLIST)
+        File.WriteAllText(Path.Combine(first, "sms.db"), "x")
+        Dim f As frmHome = Scan(Path.GetDirectoryName(first))
+
+        Dim big As String = NewRoot()
+        For i As Integer = 1 To 300
+            File.WriteAllText(Path.Combine(NewBackup(big, "b" & i, Nothing), "sms.db"), "x")
+        Next
+        Ui.Run(Sub()
+                   f.txtBackupFolderPath.Text = big
+                   f.StartBackupProcessThread()
+                   f.GetType().GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {New KeyEventArgs(Keys.Escape)})
+               End Sub)
+        Assert.True(Ui.WaitFor(Function() Not f.bwHome.IsBusy AndAlso f.Cursor Is Cursors.Default))
+        Ui.Run(Sub()
+                   Assert.Equal(1, f.lvBackupList.Items.Count)
+                   Assert.Equal(first, f.lvBackupList.Items(0).Tag)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub StartReadsTheDefaultBackupFolderOrShowsTheHint()
+        Dim config As String = NewRoot()
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", config)
+        Try
+            Dim f As frmHome = Ui.Run(Function()
+                                          Home().Show()
+                                          Return Home()
+                                      End Function)
+            Ui.Run(Sub()
+                       Assert.Equal("<Enter backup folder path>", f.txtBackupFolderPath.Text)
+                       Assert.Equal(Color.Gray, f.txtBackupFolderPath.ForeColor)
+                       Assert.Equal("Seems you have not taken any Backup via iTunes in this system", f.lblHomeStatus.Text)
+                       f.Close()
+                   End Sub)
+
+            Dim dir As String = NewBackup(Path.Combine(config, "Apple Computer", "MobileSync", "Backup"), "dev", FULL_PLIST)
+            File.WriteAllText(Path.Combine(dir, "sms.db"), "x")
+            f = Ui.Run(Function()
+                           Home().Show()
+                           Return Home()
+                       End Function)
+            Assert.True(Ui.WaitFor(Function() f.lvBackupList.Items.Count = 1))
+            Assert.Equal("Test Phone", Ui.Run(Function() f.lvBackupList.Items(0).SubItems(1).Text))
+        Finally
+            Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Nothing)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SupportCopiesTheAddressAndSaysWhenThereIsNoBackupPath()
+        Dim f As frmHome = Ui.Run(Function()
+                                      Home().Show()
+                                      Return Home()
+                                  End Function)
+        Ui.Post(Sub() f.btnSupport.PerformClick())
+        Dim support As frmSupport = Nothing
+        Assert.True(Ui.WaitFor(Function()
+                                   support = Application.OpenForms.OfType(Of frmSupport).FirstOrDefault()
+                                   Return support IsNot Nothing AndAlso support.Visible
+                               End Function))
+        Ui.Run(Sub()
+                   support.TextBox1.GetType().GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(support.TextBox1, {EventArgs.Empty})
+                   Assert.Equal("support@helpdesk.example", Clipboard.GetText())
+                   Assert.Equal("support@helpdesk.example copied to Clipboard", support.lblInfo.Text)
+
+                   f.txtBackupFolderPath.Text = ""
+                   support.btnLocate.PerformClick()
+                   Assert.Equal("Seems there is no backup path specified in Home screen.", support.lblInfo.Text)
+                   support.Close()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AboutShowsTheResourcesAndTheLogoShowsTheTrialMessage()
+        Dim f As frmHome = Ui.Run(Function()
+                                      Home().Show()
+                                      Return Home()
+                                  End Function)
+        Ui.Post(Sub() f.btnAbout.PerformClick())
+        Dim about As frmAbout = Nothing
+        Assert.True(Ui.WaitFor(Function()
+                                   about = Application.OpenForms.OfType(Of frmAbout).FirstOrDefault()
+                                   Return about IsNot Nothing AndAlso about.Visible
+                               End Function))
+        Ui.Run(Sub()
+                   Assert.Equal("iSMS Recovery v" & f.APPVERSION, about.lblAppName.Text)
+                   Assert.Equal({"www.vendor-site.example", "support@helpdesk.example"}, {about.lblWebsite.Text, about.lblEmail.Text})
+                   about.btnClose.PerformClick()
+               End Sub)
+
+        Ui.Post(Sub() f.picBucket.GetType().GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.picBucket, {EventArgs.Empty}))
+        Assert.StartsWith("To Buy Full Version visit", Ui.CloseMessageBox())
     End Sub
 End Class
