@@ -10,14 +10,30 @@ Module App
         Return iSMSRecovery.My.MyProject.Forms.frmHome
     End Function
 
+    Function ShowHome() As frmHome
+        Return Ui.Run(Function()
+                          Home().Show()
+                          Return Home()
+                      End Function)
+    End Function
+
+    ''' <summary>Waits until a window of type T is open and shown, and returns it.</summary>
+    Function WaitForWindow(Of T As Form)() As T
+        Dim found As T = Nothing
+        Assert.True(Ui.WaitFor(Function()
+                                   found = Application.OpenForms.OfType(Of T).FirstOrDefault()
+                                   Return found IsNot Nothing AndAlso found.Visible
+                               End Function), GetType(T).Name & " did not open")
+        Return found
+    End Function
+
     ''' <summary>Shows the home window, types folder into the path box and starts the scan.</summary>
     Function Scan(ByVal folder As String) As frmHome
-        Dim f As frmHome = Ui.Run(Function()
-                                      Home().Show()
-                                      Home().txtBackupFolderPath.Text = folder
-                                      Home().StartBackupProcessThread()
-                                      Return Home()
-                                  End Function)
+        Dim f As frmHome = ShowHome()
+        Ui.Run(Sub()
+                   f.txtBackupFolderPath.Text = folder
+                   f.StartBackupProcessThread()
+               End Sub)
         Assert.True(Ui.WaitFor(Function() Not f.bwHome.IsBusy AndAlso f.Cursor Is Cursors.Default))
         Return f
     End Function

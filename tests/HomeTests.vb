@@ -97,10 +97,7 @@ Public Class HomeTests
         Dim config As String = NewRoot()
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", config)
         Try
-            Dim f As frmHome = Ui.Run(Function()
-                                          Home().Show()
-                                          Return Home()
-                                      End Function)
+            Dim f As frmHome = ShowHome()
             Ui.Run(Sub()
                        Assert.Equal("<Enter backup folder path>", f.txtBackupFolderPath.Text)
                        Assert.Equal(Color.Gray, f.txtBackupFolderPath.ForeColor)
@@ -110,10 +107,7 @@ Public Class HomeTests
 
             Dim dir As String = NewBackup(Path.Combine(config, "Apple Computer", "MobileSync", "Backup"), "dev", FULL_PLIST)
             File.WriteAllText(Path.Combine(dir, "sms.db"), "x")
-            f = Ui.Run(Function()
-                           Home().Show()
-                           Return Home()
-                       End Function)
+            f = ShowHome()
             Assert.True(Ui.WaitFor(Function() f.lvBackupList.Items.Count = 1))
             Assert.Equal("Test Phone", Ui.Run(Function() f.lvBackupList.Items(0).SubItems(1).Text))
         Finally
@@ -123,16 +117,9 @@ Public Class HomeTests
 
     <Fact>
     Public Sub SupportCopiesTheAddressAndSaysWhenThereIsNoBackupPath()
-        Dim f As frmHome = Ui.Run(Function()
-                                      Home().Show()
-                                      Return Home()
-                                  End Function)
+        Dim f As frmHome = ShowHome()
         Ui.Post(Sub() f.btnSupport.PerformClick())
-        Dim support As frmSupport = Nothing
-        Assert.True(Ui.WaitFor(Function()
-                                   support = Application.OpenForms.OfType(Of frmSupport).FirstOrDefault()
-                                   Return support IsNot Nothing AndAlso support.Visible
-                               End Function))
+        Dim support As frmSupport = WaitForWindow(Of frmSupport)()
         Ui.Run(Sub()
                    support.TextBox1.GetType().GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(support.TextBox1, {EventArgs.Empty})
                    Assert.Equal("support@helpdesk.example", Clipboard.GetText())
@@ -147,16 +134,9 @@ Public Class HomeTests
 
     <Fact>
     Public Sub AboutShowsTheResourcesAndTheLogoShowsTheTrialMessage()
-        Dim f As frmHome = Ui.Run(Function()
-                                      Home().Show()
-                                      Return Home()
-                                  End Function)
+        Dim f As frmHome = ShowHome()
         Ui.Post(Sub() f.btnAbout.PerformClick())
-        Dim about As frmAbout = Nothing
-        Assert.True(Ui.WaitFor(Function()
-                                   about = Application.OpenForms.OfType(Of frmAbout).FirstOrDefault()
-                                   Return about IsNot Nothing AndAlso about.Visible
-                               End Function))
+        Dim about As frmAbout = WaitForWindow(Of frmAbout)()
         Ui.Run(Sub()
                    Assert.Equal("iSMS Recovery v" & f.APPVERSION, about.lblAppName.Text)
                    Assert.Equal({"www.vendor-site.example", "support@helpdesk.example"}, {about.lblWebsite.Text, about.lblEmail.Text})

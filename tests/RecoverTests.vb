@@ -171,7 +171,7 @@ Public Class RecoverTests
                     Application.OpenForms.OfType(Of frmRecover).Single().btnDelAbort.PerformClick()
                 End Sub)
         Ui.CloseMessageBox()
-        Dim rec As frmRecover = Ui.Run(Function() Application.OpenForms.OfType(Of frmRecover).Single())
+        Dim rec As frmRecover = WaitForWindow(Of frmRecover)()
         Assert.True(Ui.WaitFor(Function() Not rec.bwDeleted.IsBusy AndAlso rec.lblStatus.Text = "User Cancelled Recovery!"))
         Assert.Equal("Deleted (0)", Ui.Run(Function() rec.stabDeleted.Text))
 
