@@ -82,7 +82,6 @@ Partial Class frmAbout
         '
         'btnClose
         '
-        Me.btnClose.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.btnClose.Location = New System.Drawing.Point(135, 156)
         Me.btnClose.Name = "btnClose"
         Me.btnClose.Size = New System.Drawing.Size(75, 25)

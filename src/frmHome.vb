@@ -98,7 +98,7 @@ Public Class frmHome
          End If
 
          For Each dir As DirectoryInfo In diarr
-            ' Esc asks the worker to stop; the folders read so far are dropped by DoWork.
+            ' Esc asks the worker to stop; DoWork then reports the scan as cancelled.
             If bwHome.CancellationPending Then Exit For
             If bwHome.IsBusy Then
                ' idx counts backups found, not folders visited. With 3 found among 12 folders this
