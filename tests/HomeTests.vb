@@ -1,5 +1,4 @@
 Imports System.Drawing
-Imports System.Reflection
 Imports iSMSRecovery
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
@@ -83,7 +82,7 @@ Public Class HomeTests
         Ui.Run(Sub()
                    f.txtBackupFolderPath.Text = big
                    f.StartBackupProcessThread()
-                   f.GetType().GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {New KeyEventArgs(Keys.Escape)})
+                   Ui.Raise(f, "OnKeyDown", New KeyEventArgs(Keys.Escape))
                End Sub)
         Assert.True(Ui.WaitFor(Function() Not f.bwHome.IsBusy AndAlso f.Cursor Is Cursors.Default))
         Ui.Run(Sub()
@@ -121,7 +120,7 @@ Public Class HomeTests
         Ui.Post(Sub() f.btnSupport.PerformClick())
         Dim support As frmSupport = WaitForWindow(Of frmSupport)()
         Ui.Run(Sub()
-                   support.TextBox1.GetType().GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(support.TextBox1, {EventArgs.Empty})
+                   Ui.Raise(support.TextBox1, "OnClick", EventArgs.Empty)
                    Assert.Equal("support@helpdesk.example", Clipboard.GetText())
                    Assert.Equal("support@helpdesk.example copied to Clipboard", support.lblInfo.Text)
 
@@ -143,7 +142,7 @@ Public Class HomeTests
                    about.btnClose.PerformClick()
                End Sub)
 
-        Ui.Post(Sub() f.picBucket.GetType().GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.picBucket, {EventArgs.Empty}))
+        Ui.Post(Sub() Ui.Raise(f.picBucket, "OnDoubleClick", EventArgs.Empty))
         Assert.StartsWith("To Buy Full Version visit", Ui.CloseMessageBox())
     End Sub
 End Class

@@ -1,5 +1,4 @@
 Imports System.Drawing
-Imports System.Reflection
 Imports iSMSRecovery
 
 Public Class RecoverTests
@@ -33,9 +32,8 @@ Public Class RecoverTests
         Return Ui.Run(Function() CStr(rec.UnixToTime(seconds)))
     End Function
 
-    ''' <summary>Raises a protected On... event method of a control, as a key press or click would.</summary>
     Private Sub Raise(ByVal target As Control, ByVal method As String, ByVal args As EventArgs)
-        Ui.Run(Sub() target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {args.GetType()}, Nothing).Invoke(target, {args}))
+        Ui.Run(Sub() Ui.Raise(target, method, args))
     End Sub
 
     <Fact>

@@ -51,6 +51,14 @@ Module Ui
         Return False
     End Function
 
+    ''' <summary>
+    ''' Raises a protected On... event method of a control, as a key press or click would. Call on the
+    ''' message-loop thread.
+    ''' </summary>
+    Sub Raise(ByVal target As Control, ByVal method As String, ByVal args As EventArgs)
+        target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {args.GetType()}, Nothing).Invoke(target, {args})
+    End Sub
+
     ''' <summary>Waits for a message box, closes it as OK would, and returns its message.</summary>
     Function CloseMessageBox() As String
         Dim box As Form = Nothing
