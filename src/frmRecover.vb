@@ -501,10 +501,7 @@ Last:
             mDateTime = mDateTime.AddSeconds(978307200) 'for iOS6 the date is added with 31 years in seconds
         End If
         mDateTime = mDateTime.AddSeconds(UnixTime)
-        If mDateTime.IsDaylightSavingTime Then
-            mDateTime = DateAdd(DateInterval.Hour, 1, mDateTime)
-        End If
-        ' ToLocalTime treats this Unspecified value as UTC.
+        ' ToLocalTime treats this Unspecified value as UTC, and adds the summer-time hour itself.
         Return mDateTime.ToLocalTime
     End Function
 

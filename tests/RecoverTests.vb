@@ -4,8 +4,18 @@ Imports iSMSRecovery
 Public Class RecoverTests
     Implements IDisposable
 
+    Private ReadOnly machineZone As String = Environment.GetEnvironmentVariable("TZ")
+
+    ''' <summary>The dates are checked in a zone with summer time in March (Sydney's).</summary>
+    Public Sub New()
+        Environment.SetEnvironmentVariable("TZ", "Australia/Sydney")
+        TimeZoneInfo.ClearCachedData()
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         App.CloseAll()
+        Environment.SetEnvironmentVariable("TZ", machineZone)
+        TimeZoneInfo.ClearCachedData()
     End Sub
 
     ''' <summary>Two live iOS5 messages, one deleted one, and one deleted whose text is still live.</summary>
@@ -28,8 +38,9 @@ Public Class RecoverTests
         Return dir
     End Function
 
-    Private Function UnixDate(ByVal rec As frmRecover, ByVal seconds As Long) As String
-        Return Ui.Run(Function() CStr(rec.UnixToTime(seconds)))
+    ''' <summary>Seconds after the start of 1970 (iOS5) or 2001 (iOS6) as local time, the way the lists show it.</summary>
+    Private Function UnixDate(ByVal seconds As Long, Optional ByVal fromYear As Integer = 1970) As String
+        Return CStr(New DateTime(fromYear, 1, 1).AddSeconds(seconds).ToLocalTime())
     End Function
 
     Private Sub Raise(ByVal target As Control, ByVal method As String, ByVal args As EventArgs)
@@ -39,7 +50,7 @@ Public Class RecoverTests
     <Fact>
     Public Sub IOS5_ShowsLiveDeletedAndBoth()
         Dim rec As frmRecover = Recover(IOS5Backup())
-        Dim d1 As String = UnixDate(rec, 1300000000), d2 As String = UnixDate(rec, 1300000100), d3 As String = UnixDate(rec, 1300000200)
+        Dim d1 As String = UnixDate(1300000000), d2 As String = UnixDate(1300000100), d3 As String = UnixDate(1300000200)
 
         Assert.Equal({"1 | Alice Smith | Received | " & d1 & " | Hello there", "2 | +15550101 | Sent | " & d2 & " | See you soon"}, Rows(rec.lvLive))
         ' The deleted "See you soon" is dropped because that text is still live.
@@ -59,8 +70,8 @@ Public Class RecoverTests
         MakeContacts(dir, "Bob", "Jones", "+15550199")
 
         Dim rec As frmRecover = Recover(dir)
-        Assert.Equal({"1 | +15550100 | Received | " & UnixDate(rec, 400000000) & " | Live hello"}, Rows(rec.lvLive))
-        Assert.Equal({"1 | Bob Jones | Sent | " & UnixDate(rec, 400000100) & " | Secret to delete"}, Rows(rec.lvDeleted))
+        Assert.Equal({"1 | +15550100 | Received | " & UnixDate(400000000, 2001) & " | Live hello"}, Rows(rec.lvLive))
+        Assert.Equal({"1 | Bob Jones | Sent | " & UnixDate(400000100, 2001) & " | Secret to delete"}, Rows(rec.lvDeleted))
         Ui.Run(Sub()
                    Assert.Equal("+15550199", rec.lvDeleted.Items(0).Tag)
                    Assert.Equal(2, rec.lvAll.Items.Count)
@@ -142,7 +153,7 @@ Public Class RecoverTests
     Public Sub ExportWritesEveryColumnOfADeletedRowAndRefusesAnEmptyTab()
         Dim rec As frmRecover = Recover(IOS5Backup())
         Dim csv As String = Path.GetTempFileName(), txt As String = Path.GetTempFileName()
-        Dim d3 As String = UnixDate(rec, 1300000200)
+        Dim d3 As String = UnixDate(1300000200)
         Ui.Run(Sub()
                    Assert.True(rec.ExportToCSV(csv, rec.lvDeleted))
                    Assert.True(rec.ExportToTXT(txt, rec.lvDeleted))
