@@ -1208,7 +1208,10 @@ CheckDuplicate:
                 End If
             Next
             ' This reads iOS6ContactsRecord, which bwContacts fills while this scan runs.
-            ' RecoverMessages starts both workers at the same time.
+            ' RecoverMessages starts both workers at the same time, so bwContacts' end is awaited.
+            Do While bwContacts.IsBusy
+                System.Threading.Thread.Sleep(100)
+            Loop
             ResolveiOS6DeletedPhoneNumbers(lvDeleted, bCancel)
             bwDeleted.ReportProgress(97)
             ' This looks up the resolved numbers in the contacts database. Its cancel check reads
