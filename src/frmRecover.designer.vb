@@ -78,7 +78,7 @@ Partial Class frmRecover
         '
         'dlgFolderBrowser
         '
-        Me.dlgFolderBrowser.RootFolder = System.Environment.SpecialFolder.Recent
+        Me.dlgFolderBrowser.RootFolder = System.Environment.SpecialFolder.MyComputer
         Me.dlgFolderBrowser.SelectedPath = "C:\Users\SampleUser\AppData\Roaming\Apple Computer\MobileSync\Backup"
         '
         'statusRecoveryContainer
