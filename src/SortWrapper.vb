@@ -46,8 +46,7 @@ Public Class SortWrapper
 
             ElseIf cx.sortColumn = 3 Then
 
-                ' If either cell is not a date, the pair is compared as text, so a date next to a
-                ' non-date cell sorts by string order.
+                ' A date sorts after a non-date cell such as "-"; two non-date cells compare as text.
                 If IsDate(cx.sortItem.SubItems(cx.sortColumn).Text) And _
                    IsDate(cy.sortItem.SubItems(cy.sortColumn).Text) Then
 
@@ -58,6 +57,8 @@ Public Class SortWrapper
                     uy = CDate(cy.sortItem.SubItems(cy.sortColumn).Text)
 
                     Return ux.CompareTo(uy) * IIf(ascending, 1, -1)
+                ElseIf IsDate(cx.sortItem.SubItems(cx.sortColumn).Text) Or IsDate(cy.sortItem.SubItems(cy.sortColumn).Text) Then
+                    Return IIf(IsDate(cx.sortItem.SubItems(cx.sortColumn).Text), 1, -1) * IIf(ascending, 1, -1)
                 Else
                     Return cx.sortItem.SubItems(cx.sortColumn).Text.CompareTo(cy.sortItem.SubItems(cy.sortColumn).Text) * IIf(ascending, 1, -1)
                 End If
