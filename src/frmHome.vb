@@ -158,7 +158,7 @@ Public Class frmHome
          If File.Exists(plistfilename) = False Then Exit Sub
          ' An empty info.plist is skipped, so the row keeps its "Unknown" columns and OrangeRed
          ' colour.
-         If File.OpenRead(plistfilename).Length = 0 Then Exit Sub
+         If New FileInfo(plistfilename).Length = 0 Then Exit Sub
 
          Dim settings As New XmlReaderSettings()
          ' The plist DOCTYPE is ignored and no resolver is set, so the referenced DTD is neither
@@ -288,7 +288,7 @@ Public Class frmHome
          lblHomeStatus.Text = lvBackupList.SelectedItems(0).Tag
          btnRecover.Enabled = True
       Else
-         lblStatus.Text = ""
+         lblHomeStatus.Text = ""
          btnRecover.Enabled = False
       End If
    End Sub
@@ -351,11 +351,11 @@ Public Class frmHome
          lblHomeStatus.Text = My.Resources.NO_BACKUP_FOUND
          btnRecover.Enabled = False
       Else
+         ' Selecting the first row raises SelectedIndexChanged, which shows its path and enables
+         ' Recover; the count below then takes the status until another row is chosen.
+         lvBackupList.Items(0).Selected = True
          ' 1 gives "1 backup found." and 3 gives "3 backups found."
          lblHomeStatus.Text = lvBackupList.Items.Count.ToString & IIf(lvBackupList.Items.Count > 1, " backups", " backup").ToString & " found."
-         ' Selecting the first row raises SelectedIndexChanged, which shows its path and enables
-         ' Recover.
-         lvBackupList.Items(0).Selected = True
          btnRecover.Enabled = True
       End If
       lvBackupList.Refresh()

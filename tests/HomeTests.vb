@@ -50,10 +50,10 @@ Public Class HomeTests
                    Assert.Equal(Color.DarkGreen, rows(0).ForeColor)
                    Assert.Equal({"Unknown", "Unknown", "Unknown", "Unknown"}, rows(1).SubItems.Cast(Of ListViewItem.ListViewSubItem).Skip(1).Select(Function(s) s.Text))
                    Assert.Equal(Color.OrangeRed, rows(1).ForeColor)
-                   ' Selecting the first row shows its path in the status and enables Recover.
+                   ' The first row is selected, which enables Recover, and the status tells how many were found.
                    Assert.True(f.lvBackupList.Items(0).Selected)
                    Assert.True(f.btnRecover.Enabled)
-                   Assert.Equal(CStr(f.lvBackupList.Items(0).Tag), f.lblHomeStatus.Text)
+                   Assert.Equal("2 backups found.", f.lblHomeStatus.Text)
                End Sub)
     End Sub
 
