@@ -152,7 +152,8 @@ Public Class frmRecover
 
         'now recover those deleted ones
         If bwDeleted.IsBusy <> True Then
-            ' Timer1 updates lblElapsed from stTime until bwCompare completes.
+            ' Timer1 updates lblElapsed from stTime until bwCompare completes, or bwDeleted is
+            ' cancelled or fails.
             lblTime.Text = "Started: " & Now
             stTime = Now
             Timer1.Enabled = True
@@ -611,6 +612,8 @@ Last:
                 'add all information in SMS table together, and then goes on to add CR LF after it as the text of live message could be very very long
                 If (bwLive.CancellationPending) Then
                     bCancel = True
+                    reader.Close()
+                    conSQL.Dispose()
                     GoTo Last
                 End If
 
@@ -1749,10 +1752,10 @@ Last:
                 txtSearch.Focus()
 
             Else 'no, this is the next search cycle for the same string
-                lblStatus.Text = curSelectedRow + 1 & " of (" & foundRows.Count.ToString & ") matching record(s) found"
                 curView.Items(foundRows(curSelectedRow)).BackColor = Color.LightGoldenrodYellow
                 curSelectedRow += 1
                 curSelectedRow = curSelectedRow Mod foundRows.Count
+                lblStatus.Text = curSelectedRow + 1 & " of (" & foundRows.Count.ToString & ") matching record(s) found"
                 If curSelectedRow = foundRows.Count Then 'end of search
                     lblStatus.Text = "End of Search"
                     Exit Sub
@@ -1882,7 +1885,9 @@ Last:
             If IsNothing(.FileName) Then
                 Exit Sub
             End If
-            ExportToTXT(.FileName, curView)
+            If Not ExportToTXT(.FileName, curView) Then
+                MsgBox("Could not write " & .FileName, MsgBoxStyle.OkOnly, "Export as TAB delimitted Text")
+            End If
         End With
 
 
@@ -2038,10 +2043,12 @@ Last:
                 lblStatus.Text = "User Cancelled Recovery!"
                 stabDeleted.Text = "Deleted (0)"
                 ShowDeletedProgress(False)
+                Timer1.Enabled = False
                 GoTo Last
             ElseIf e.Error IsNot Nothing Then
                 lblStatus.Text = "Error: " & e.Error.Message
                 stabDeleted.Text = "Deleted (" & lvDeleted.Items.Count.ToString & ")"
+                Timer1.Enabled = False
                 GoTo Last
             End If
             lblDelPercent.Text = "Processing the messages...this may take a few minutes"
@@ -2400,7 +2407,9 @@ Last:
             If IsNothing(.FileName) Then
                 Exit Sub
             End If
-            ExportToCSV(.FileName, curView)
+            If Not ExportToCSV(.FileName, curView) Then
+                MsgBox("Could not write " & .FileName, MsgBoxStyle.OkOnly, "Export to Excel")
+            End If
 
         End With
     End Sub
