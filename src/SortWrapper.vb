@@ -47,8 +47,9 @@ Public Class SortWrapper
             ElseIf cx.sortColumn = 3 Then
 
                 ' A date sorts after a non-date cell such as "-"; two non-date cells compare as text.
-                If IsDate(cx.sortItem.SubItems(cx.sortColumn).Text) And _
-                   IsDate(cy.sortItem.SubItems(cy.sortColumn).Text) Then
+                Dim xIsDate As Boolean = IsDate(cx.sortItem.SubItems(cx.sortColumn).Text)
+                Dim yIsDate As Boolean = IsDate(cy.sortItem.SubItems(cy.sortColumn).Text)
+                If xIsDate And yIsDate Then
 
                     'If the column contains date Type data, then compare type-sensitively
                     Dim ux As Date
@@ -57,8 +58,8 @@ Public Class SortWrapper
                     uy = CDate(cy.sortItem.SubItems(cy.sortColumn).Text)
 
                     Return ux.CompareTo(uy) * IIf(ascending, 1, -1)
-                ElseIf IsDate(cx.sortItem.SubItems(cx.sortColumn).Text) Or IsDate(cy.sortItem.SubItems(cy.sortColumn).Text) Then
-                    Return IIf(IsDate(cx.sortItem.SubItems(cx.sortColumn).Text), 1, -1) * IIf(ascending, 1, -1)
+                ElseIf xIsDate Or yIsDate Then
+                    Return IIf(xIsDate, 1, -1) * IIf(ascending, 1, -1)
                 Else
                     Return cx.sortItem.SubItems(cx.sortColumn).Text.CompareTo(cy.sortItem.SubItems(cy.sortColumn).Text) * IIf(ascending, 1, -1)
                 End If
