@@ -150,7 +150,6 @@ Public Class frmHome
       Dim plistfilename As String
       Dim keyLabel, keyValue As String
       Dim id As Integer
-      Dim key As String
 
       Try
          'First, load the property list file
@@ -268,7 +267,6 @@ Public Class frmHome
    End Sub
 
    Private Sub lvBackupList_Click(ByVal sender As Object, ByVal e As EventArgs) Handles lvBackupList.Click
-      Dim lvTemp As ListView = TryCast(sender, ListView)
    End Sub
 
    Private Sub lvBackupList_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lvBackupList.DoubleClick

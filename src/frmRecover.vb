@@ -112,14 +112,12 @@ Public Class frmRecover
 
         'check if SMS DB is from iOS 6
         Try
-            Dim strDBName As String
             'This code gets the data from the SQLite database file
             'Create SQLiteConnection
             Dim conSQL As New SQLiteConnection()
             'Create SQLiteCommnand
-            Dim cmdSQL As New SQLiteCommand()
+            Dim cmdSQL As SQLiteCommand
             Dim readerSQL As SQLiteDataReader
-            strDBName = ""
             conSQL.ConnectionString = "Data Source=" & SMSDBFilePath
             'Open connection
             conSQL.Open()
@@ -173,7 +171,6 @@ Public Class frmRecover
     ''' accepted, so alphanumeric sender names pass. An empty string returns True.
     ''' </summary>
     Public Function IsValidServiceNumber(ByVal PhNumber As String) As Boolean
-        Dim output As String = Nothing
         For ctr As Integer = 0 To PhNumber.Length - 1
             If (Asc(PhNumber.Chars(ctr)) >= 48 And Asc(PhNumber.Chars(ctr)) <= 57) Or _
                 (Asc(PhNumber.Chars(ctr)) >= 97 And Asc(PhNumber.Chars(ctr)) <= 122) Or _
@@ -190,7 +187,6 @@ Public Class frmRecover
     ''' Same as IsValidServiceNumber but without letters; an empty string also returns True.
     ''' </summary>
     Public Function IsValidPhoneNumber(ByVal PhNumber As String) As Boolean
-        Dim output As String = Nothing
         For ctr As Integer = 0 To PhNumber.Length - 1
             If (Asc(PhNumber.Chars(ctr)) >= 48 And Asc(PhNumber.Chars(ctr)) <= 57) Or _
                 (Asc(PhNumber.Chars(ctr)) = 43) Or (Asc(PhNumber.Chars(ctr)) = 32) Or (Asc(PhNumber.Chars(ctr)) = 40) Or (Asc(PhNumber.Chars(ctr)) = 41) Then
@@ -239,7 +235,6 @@ Public Class frmRecover
         Dim cmd As SQLiteCommand
         Dim reader As SQLiteDataReader
         Dim conSQL As New SQLiteConnection()
-        cmd = New SQLiteCommand()
         reader = Nothing
         Dim ContactsDBPath As String = IO.Path.Combine(SelectedDBPath, My.Resources.CONTACTS_FILENAME)
         If (Not IO.File.Exists(ContactsDBPath)) Then
@@ -334,14 +329,12 @@ Public Class frmRecover
             End If
             bwDeleted.ReportProgress(0, "Recovering Deleted Messages...")
             Dim ctr As Integer = 4
-            Dim numFound As Integer = 0
             Dim field0 As Integer
             Dim field1 As Integer
             Dim bMatch As Boolean
             Dim MsgDate As Date
             Dim FILETIME As Long
             Dim MsgType As Byte
-            Dim text_look_back As String
             Dim text As String = ""
             Dim j As Integer
             Dim PhoneNumber As Integer
@@ -411,8 +404,6 @@ Public Class frmRecover
                     Dim Phnumber_OK As String = Nothing
                     'this fetches the phone number from the binary structure
                     Phnumber_OK = Mid(System.Text.Encoding.Default.GetString(b), ctr + iCtr + 1, field1)
-
-                    text_look_back = Mid(System.Text.Encoding.Default.GetString(b), ctr + iCtr + field1 + 1, 4)
 
                     ' After the phone number come 4 date bytes, then field0 bytes of text, then
                     ' the type byte. The text starts at Mid position +5, which is byte ctr + iCtr
@@ -587,8 +578,8 @@ Last:
             Dim conSQL As New SQLiteConnection()
 
             'Create SQLiteCommnand
-            Dim cmdSQL As New SQLiteCommand()
-            Dim cmdAddr As New SQLiteCommand()
+            Dim cmdSQL As SQLiteCommand
+            Dim cmdAddr As SQLiteCommand
             Dim reader As SQLiteDataReader
             strAppend = ""
             conSQL.ConnectionString = "Data Source=" & SMSDBFilePath
@@ -724,7 +715,7 @@ Last:
     ''' </summary>
     Public Sub ResolveiOS6LivePhoneNumbers(ByRef lvCompare As ListView, ByRef bCancel As Boolean)
         Dim conSQL As New SQLiteConnection()
-        Dim cmd As New SQLiteCommand()
+        Dim cmd As SQLiteCommand
         Try
             Dim reader As SQLiteDataReader
             conSQL.ConnectionString = "Data Source=" & SMSDBFilePath
@@ -743,7 +734,6 @@ Last:
                 lvCompare.Items(ctr).SubItems(COL_NAME).Text = " - " 'clean up the number first
                 lvCompare.Items(ctr).SubItems(COL_NAME).ForeColor = Color.LightGray
             Next
-            Dim i As Integer = 1
             While reader.Read
                 If bwLive.CancellationPending Then
                     bCancel = True
@@ -773,14 +763,11 @@ Last:
     ''' wins. iOS6ContactsRecord must already exist when this runs.
     ''' </summary>
     Public Sub ResolveiOS6DeletedPhoneNumbers(ByRef lvCompare As ListView, ByRef bCancel As Boolean)
-        Dim I As Integer = 0
-
         For ctr As Integer = 0 To lvCompare.Items.Count - 1
             For x As Integer = 0 To iOS6ContactsRecord.Count - 1
                 If lvCompare.Items(ctr).Tag = CStr(iOS6ContactsRecord(x).handleid) Then
                     lvCompare.Items(ctr).SubItems(COL_NAME).Text = iOS6ContactsRecord(x).phonenum
                     lvCompare.Items(ctr).Tag = iOS6ContactsRecord(x).phonenum
-                    I += 1
                 End If
             Next x
         Next
@@ -864,7 +851,6 @@ Last:
     'recovers messages from iOS6
     Public Function RecoverIOS6Messages(ByRef bCancel As Boolean) As ListView
         Dim records() As IOS6DB = Nothing
-        Dim status As String = Me.lblStatus.Text
         Dim lvDeleted As New ListView
         Try
             bwDeleted.ReportProgress(0, "Recovering deleted SMS information...")
@@ -874,9 +860,7 @@ Last:
             Dim bMatch As Boolean
             Dim errors As Integer
             Dim index As Integer
-            Dim PhoneNumber As Integer
             Dim field0 As Integer
-            Dim field1 As Integer
             Dim diff As Integer
             Dim MsgDate As Date
             Dim FILETIME As Long
@@ -897,9 +881,7 @@ Last:
                     Exit For
                 End If
                 field0 = 0
-                field1 = 0
                 bMatch = False
-                PhoneNumber = 0
                 diff = 0
                 errors = 0
                 ' IOS6_SUPPORT is True at declaration. If it is False, no candidate ever matches
@@ -1231,7 +1213,6 @@ Last:
     'should save code an not use it
     Public Function RecoverIOS5Messages_New(ByRef bCancel As Boolean) As ListView
         Dim lvDeleted As New ListView
-        Dim status As String = Me.lblStatus.Text
         Try
             bwDeleted.ReportProgress(0, "Recovering deleted SMS information...")
             Dim index As Integer
@@ -2038,7 +2019,6 @@ Last:
 
     Private Sub bwDeleted_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bwDeleted.RunWorkerCompleted
         Try
-            Dim newrec As Integer = 0
             If (e.Cancelled = True) Then
                 lblStatus.Text = "User Cancelled Recovery!"
                 stabDeleted.Text = "Deleted (0)"

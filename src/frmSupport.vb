@@ -13,13 +13,13 @@ Public Class frmSupport
         ' Process.Start opens the folder in the shell. An empty or missing path throws, which
         ' falls back to the default location.
         Try
-            Dim oProc As System.Diagnostics.Process = System.Diagnostics.Process.Start(BackupFinalPath)
+            System.Diagnostics.Process.Start(BackupFinalPath)
         Catch err As System.Exception
             ' The timer resets the message after its 3000 ms interval.
             Timer1.Enabled = True
             If System.IO.Directory.Exists(frmHome.rootPath) Then
                 lblInfo.Text = "Seems there is no backup. Opened the default iTunes backup location."
-                Dim oProc As System.Diagnostics.Process = System.Diagnostics.Process.Start(frmHome.rootPath)
+                System.Diagnostics.Process.Start(frmHome.rootPath)
             Else
                 lblInfo.Text = "Seems there is no backup path specified in Home screen."
             End If
