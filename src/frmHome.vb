@@ -353,7 +353,7 @@ Public Class frmHome
          ' Recover; the count below then takes the status until another row is chosen.
          lvBackupList.Items(0).Selected = True
          ' 1 gives "1 backup found." and 3 gives "3 backups found."
-         lblHomeStatus.Text = lvBackupList.Items.Count.ToString & IIf(lvBackupList.Items.Count > 1, " backups", " backup").ToString & " found."
+         lblHomeStatus.Text = lvBackupList.Items.Count.ToString & IIf(lvBackupList.Items.Count > 1, " backups", " backup") & " found."
          btnRecover.Enabled = True
       End If
       lvBackupList.Refresh()

@@ -1157,7 +1157,7 @@ CheckDuplicate:
                             ' are dropped, not replaced.
                             For I = 0 To records(numFound).text.Length - 1
                                 If (Asc(records(numFound).text.Chars(I)) >= 32 And Asc(records(numFound).text.Chars(I)) <= 127) Or (Asc(records(numFound).text.Chars(I)) = 10) Or (Asc(records(numFound).text.Chars(I)) = 13) Then
-                                    sText &= CStr(records(numFound).text.Chars(I))
+                                    sText &= records(numFound).text.Chars(I)
                                 End If
                             Next
                             'add deleted items to deleted listview
@@ -1475,7 +1475,7 @@ CheckDuplicate:
                         If Not IsNothing(records(numFound).text) Then
                             For I As Integer = 0 To records(numFound).text.Length - 1
                                 If (Asc(records(numFound).text.Chars(I)) >= 32 And Asc(records(numFound).text.Chars(I)) <= 127) Or (Asc(records(numFound).text.Chars(I)) = 10) Or (Asc(records(numFound).text.Chars(I)) = 13) Then
-                                    sText &= CStr(records(numFound).text.Chars(I))
+                                    sText &= records(numFound).text.Chars(I)
                                 End If
                             Next
                             If Not (frmHome.chkSmartFilter.Checked) Or (frmHome.chkSmartFilter.Checked And lvDeleted.Items.Count < frmHome.TRAIL_MSG_COUNT) Then
@@ -2214,18 +2214,18 @@ Last:
                     ' Only a string of letters, digits, '+', space and parentheses is kept as the
                     ' number. Otherwise phonenum stays Nothing, though the offset still advances.
                     If Me.IsValidServiceNumber(tmp) Then
-                        iOS6ContactsRecord(j).phonenum = CStr(tmp)
+                        iOS6ContactsRecord(j).phonenum = tmp
                     End If
                     curIndex += iOS6ContactsRecord(j).phonenum_len
                 End If
 
                 If (iOS6ContactsRecord(j).country_len > 0) Then
-                    iOS6ContactsRecord(j).country = CStr(SubStr(b, I + curIndex, iOS6ContactsRecord(j).country_len))
+                    iOS6ContactsRecord(j).country = SubStr(b, I + curIndex, iOS6ContactsRecord(j).country_len)
                     curIndex += iOS6ContactsRecord(j).country_len
                 End If
 
                 If (iOS6ContactsRecord(j).servicecenter_len > 0) Then
-                    iOS6ContactsRecord(j).servicecenter = CStr(SubStr(b, I + curIndex, iOS6ContactsRecord(j).servicecenter_len))
+                    iOS6ContactsRecord(j).servicecenter = SubStr(b, I + curIndex, iOS6ContactsRecord(j).servicecenter_len)
                     curIndex += iOS6ContactsRecord(j).servicecenter_len
                 End If
 
@@ -2302,7 +2302,7 @@ Last:
                 frmQuickView.txtName.BackColor = Color.Snow
                 frmQuickView.rtbMessage.BackColor = Color.Snow
             End If
-            frmQuickView.Text = CStr(item.SubItems(0).Text) & ". " & CStr(item.SubItems(1).Text)
+            frmQuickView.Text = item.SubItems(0).Text & ". " & item.SubItems(1).Text
             'now start to show the name only if a valid name is found or string is not empty
             If item.SubItems(1).Text <> " - " Then
                 If Not (IsNothing(item.Tag)) Then
@@ -2317,9 +2317,9 @@ Last:
                 frmQuickView.txtName.Text = "Unknown"
                 frmQuickView.txtName.ForeColor = Color.LightGray
             End If
-            frmQuickView.txtDate.Text = CStr(item.SubItems(2).Text) 'changes the status of type sent, deleted, unsent etc
-            frmQuickView.txtDate.Text &= " on " & CStr(item.SubItems(3).Text) 'changes the time that will show in quick view
-            frmQuickView.rtbMessage.Text = CStr(item.SubItems(4).Text) 'changes the message that will show in quick view
+            frmQuickView.txtDate.Text = item.SubItems(2).Text 'changes the status of type sent, deleted, unsent etc
+            frmQuickView.txtDate.Text &= " on " & item.SubItems(3).Text 'changes the time that will show in quick view
+            frmQuickView.rtbMessage.Text = item.SubItems(4).Text 'changes the message that will show in quick view
 
         End If
     End Sub
@@ -2348,7 +2348,7 @@ Last:
                 chkQuickView.BackColor = Color.Snow
                 ' QuickView is shown with this form as its owner, so it stays above this form and
                 ' closes with it.
-                frmQuickView.Show(CType(Me, IWin32Window))
+                frmQuickView.Show(Me)
                 frmQuickView.Left = Me.Left + Me.Width
                 frmQuickView.Top = Me.Top
                 frmQuickView.Height = Me.Height
