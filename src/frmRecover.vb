@@ -637,13 +637,13 @@ Last:
                             readerAddr.Read()
                             If readerAddr.HasRows Then
                                 If (Not (IsDBNull(readerAddr.GetValue(0)))) Then
-                                    Item.SubItems(1).Text = CStr(readerAddr.GetValue(0))
+                                    Item.SubItems(COL_NAME).Text = CStr(readerAddr.GetValue(0))
                                     ' Tag keeps the number from handle, so it survives MapContacts
                                     ' replacing the column text with a name. The exports then
                                     ' write "name (number)".
-                                    Item.Tag = Item.SubItems(1).Text
+                                    Item.Tag = Item.SubItems(COL_NAME).Text
                                 Else
-                                    Item.SubItems(1).Text = "-"
+                                    Item.SubItems(COL_NAME).Text = "-"
                                 End If
                             End If
                             readerAddr.Close()
@@ -651,19 +651,19 @@ Last:
                         strAppend &= reader.GetValue(fieldIndex).ToString() & vbTab
                     ElseIf Not bIOS6 And reader.GetName(fieldIndex) = "address" Then
                         If (Not (IsDBNull(reader.GetValue(fieldIndex)))) Then
-                            Item.SubItems(1).Text = CStr(reader.GetValue(fieldIndex))
+                            Item.SubItems(COL_NAME).Text = CStr(reader.GetValue(fieldIndex))
                         End If
                         strAppend &= reader.GetValue(fieldIndex).ToString() & vbTab
                     ElseIf bIOS6 And reader.GetName(fieldIndex) = "is_from_me" Then
                         If (Not (IsDBNull(reader.GetValue(fieldIndex)))) Then
                             ' An is_from_me value of 1 is shown as Sent; any other non-null value
                             ' is shown as Received.
-                            Item.SubItems(2).Text = IIf(reader.GetValue(fieldIndex) = 1, "Sent", "Received")
+                            Item.SubItems(COL_MSGTYPE).Text = IIf(reader.GetValue(fieldIndex) = 1, "Sent", "Received")
                         End If
                         strAppend &= reader.GetValue(fieldIndex).ToString() & vbTab
                     ElseIf Not bIOS6 And reader.GetName(fieldIndex) = "flags" Then
                         If (Not (IsDBNull(reader.GetValue(fieldIndex)))) Then
-                            Item.SubItems(2).Text = GetMsgType(CInt(reader.GetValue(fieldIndex)))
+                            Item.SubItems(COL_MSGTYPE).Text = GetMsgType(CInt(reader.GetValue(fieldIndex)))
                         End If
                         strAppend &= reader.GetValue(fieldIndex).ToString() & vbTab
                     ElseIf reader.GetName(fieldIndex) = "date" Then
@@ -671,12 +671,12 @@ Last:
                             ' The date goes through UnixToTime, which adds the 2001 offset only
                             ' when bIOS6 is set. bIOS6 must therefore be set before this worker
                             ' starts.
-                            Item.SubItems(3).Text = CStr(UnixToTime(CDbl(reader.GetValue(fieldIndex))))
+                            Item.SubItems(COL_MSGDATE).Text = CStr(UnixToTime(CDbl(reader.GetValue(fieldIndex))))
                         End If
                         strAppend &= UnixToTime(CDbl(reader.GetValue(fieldIndex))).ToString() & vbTab
                     ElseIf reader.GetName(fieldIndex) = "text" Then
                         If (Not (IsDBNull(reader.GetValue(fieldIndex)))) Then
-                            Item.SubItems(4).Text = CStr(reader.GetValue(fieldIndex))
+                            Item.SubItems(COL_MSG).Text = CStr(reader.GetValue(fieldIndex))
                         End If
                         strAppend &= reader.GetValue(fieldIndex).ToString() & vbTab
                     End If
@@ -1511,7 +1511,7 @@ Last:
         Dim bFound As Boolean = False
         Try
             For tCtr As Integer = 0 To lvLive.Items.Count - 1
-                If newRecord._date.ToString() = lvLive.Items(tCtr).SubItems(COL_MSGDATE).Text And newRecord.text = lvLive.Items(tCtr).SubItems(COL_MSG).Text And newRecord.is_from_me = IIf(lvLive.Items(tCtr).SubItems(2).Text = "Sent", 1, 0) Then
+                If newRecord._date.ToString() = lvLive.Items(tCtr).SubItems(COL_MSGDATE).Text And newRecord.text = lvLive.Items(tCtr).SubItems(COL_MSG).Text And newRecord.is_from_me = IIf(lvLive.Items(tCtr).SubItems(COL_MSGTYPE).Text = "Sent", 1, 0) Then
                     bFound = True
                     Exit For
                 End If
@@ -2302,9 +2302,9 @@ Last:
                 frmQuickView.txtName.BackColor = Color.Snow
                 frmQuickView.rtbMessage.BackColor = Color.Snow
             End If
-            frmQuickView.Text = item.SubItems(0).Text & ". " & item.SubItems(1).Text
+            frmQuickView.Text = item.SubItems(COL_SNO).Text & ". " & item.SubItems(COL_NAME).Text
             'now start to show the name only if a valid name is found or string is not empty
-            If item.SubItems(1).Text <> " - " Then
+            If item.SubItems(COL_NAME).Text <> " - " Then
                 If Not (IsNothing(item.Tag)) Then
                     frmQuickView.txtName.Text = item.Tag.ToString()
                     frmQuickView.txtName.ForeColor = Color.Black
@@ -2317,9 +2317,9 @@ Last:
                 frmQuickView.txtName.Text = "Unknown"
                 frmQuickView.txtName.ForeColor = Color.LightGray
             End If
-            frmQuickView.txtDate.Text = item.SubItems(2).Text 'changes the status of type sent, deleted, unsent etc
-            frmQuickView.txtDate.Text &= " on " & item.SubItems(3).Text 'changes the time that will show in quick view
-            frmQuickView.rtbMessage.Text = item.SubItems(4).Text 'changes the message that will show in quick view
+            frmQuickView.txtDate.Text = item.SubItems(COL_MSGTYPE).Text 'changes the status of type sent, deleted, unsent etc
+            frmQuickView.txtDate.Text &= " on " & item.SubItems(COL_MSGDATE).Text 'changes the time that will show in quick view
+            frmQuickView.rtbMessage.Text = item.SubItems(COL_MSG).Text 'changes the message that will show in quick view
 
         End If
     End Sub
