@@ -329,15 +329,15 @@ Public Class frmRecover
             End If
             bwDeleted.ReportProgress(0, "Recovering Deleted Messages...")
             Dim ctr As Integer = 4
-            Dim field0 As Integer
-            Dim field1 As Integer
+            Dim msgLen As Integer
+            Dim phoneLen As Integer
             Dim bMatch As Boolean
             Dim MsgDate As Date
-            Dim FILETIME As Long
+            Dim timestamp As Long
             Dim MsgType As Byte
             Dim text As String = ""
             Dim j As Integer
-            Dim PhoneNumber As Integer
+            Dim afterLengthField As Integer
             Dim bDuplicate As Boolean
             Dim itemIndex As Integer = 1
             Dim progstep As Integer = CInt(fileLen / 100)
@@ -353,42 +353,41 @@ Public Class frmRecover
                 If ctr + 20 >= fileLen Then
                     Exit For
                 End If
-                field0 = 0
-                field1 = 0
+                msgLen = 0
+                phoneLen = 0
                 bMatch = False
-                PhoneNumber = 0
+                afterLengthField = 0
                 ' This is an iOS5 record candidate with a one-byte text length: fixed bytes at 0,
                 ' +2 and +10 to +13, and a type byte at +14 of 1, 8 or 9.
                 If (b(ctr + 0) = 4 And b(ctr + 2) = 1 And b(ctr + 10) = 0 And b(ctr + 11) = 17 And b(ctr + 12) = 0 And b(ctr + 13) = 0 And (b(ctr + 14) = 1 Or b(ctr + 14) = 8 Or b(ctr + 14) = 9)) Then
-                    ' field0 becomes the text length. A header byte of 23 gives (23 - 15) / 2 + 1
-                    ' = 5 characters.
-                    field0 = GetMsgLengthFromHex(b(ctr + 1)) 'Message length field
+                    ' A header byte of 23 gives a text length of (23 - 15) / 2 + 1 = 5
+                    ' characters.
+                    msgLen = GetMsgLengthFromHex(b(ctr + 1)) 'Message length field
                     ' The byte just before the match holds the phone number length, in the same
                     ' length code.
-                    field1 = GetMsgLengthFromHex(b(ctr - 1)) 'Phone number length field
-                    ' PhoneNumber is a byte offset here. The search for the first phone character
-                    ' starts 2 bytes after ctr in the one-byte form and 3 bytes after in the
-                    ' two-byte form.
-                    PhoneNumber = 2
+                    phoneLen = GetMsgLengthFromHex(b(ctr - 1)) 'Phone number length field
+                    ' The search for the first phone character starts 2 bytes after ctr in the
+                    ' one-byte form and 3 bytes after in the two-byte form.
+                    afterLengthField = 2
                     bMatch = True
                 ElseIf (b(ctr + 0) = 4 And b(ctr + 3) = 1 And b(ctr + 11) = 0 And b(ctr + 12) = 17 And b(ctr + 13) = 0 And b(ctr + 14) = 0 And (b(ctr + 15) = 1 Or b(ctr + 15) = 8 Or b(ctr + 15) = 9)) Then
                     'Message length field might have 2 upper bytes in greater than 128 chars SMS
                     If (b(ctr + 1) = 129) Then
                         ' In the two-byte length form, a first byte of 129 adds 64 and 130 adds
                         ' 128 to the value decoded from the second byte, so 129 then 23 gives 64 +
-                        ' 5 = 69. Any other first byte leaves field0 at 0, and the text comes back
+                        ' 5 = 69. Any other first byte leaves msgLen at 0, and the text comes back
                         ' empty.
-                        field0 = 64 + GetMsgLengthFromHex(b(ctr + 2)) 'Message length field
+                        msgLen = 64 + GetMsgLengthFromHex(b(ctr + 2)) 'Message length field
                     ElseIf (b(ctr + 1) = 130) Then
-                        field0 = 128 + GetMsgLengthFromHex(b(ctr + 2)) 'Message length field
+                        msgLen = 128 + GetMsgLengthFromHex(b(ctr + 2)) 'Message length field
                     End If
-                    field1 = GetMsgLengthFromHex(b(ctr - 1)) 'Phone number length field
-                    PhoneNumber = 3
+                    phoneLen = GetMsgLengthFromHex(b(ctr - 1)) 'Phone number length field
+                    afterLengthField = 3
                     bMatch = True
                 End If
 
                 If (bMatch) Then
-                    Dim iCtr As Integer = PhoneNumber
+                    Dim iCtr As Integer = afterLengthField
                     ' This moves forward to the first letter, digit or '+', which is taken as the
                     ' start of the phone number. It stops 20 bytes short of the end of the file.
                     While ctr + iCtr < fileLen - 20
@@ -401,26 +400,26 @@ Public Class frmRecover
                     ' Mid is 1-based, so position ctr + iCtr + 1 is byte ctr + iCtr. String
                     ' positions equal byte offsets only while Encoding.Default decodes one byte to
                     ' one character.
-                    Dim Phnumber_OK As String = Nothing
+                    Dim phoneNumber As String = Nothing
                     'this fetches the phone number from the binary structure
-                    Phnumber_OK = Mid(System.Text.Encoding.Default.GetString(b), ctr + iCtr + 1, field1)
+                    phoneNumber = Mid(System.Text.Encoding.Default.GetString(b), ctr + iCtr + 1, phoneLen)
 
-                    ' After the phone number come 4 date bytes, then field0 bytes of text, then
+                    ' After the phone number come 4 date bytes, then msgLen bytes of text, then
                     ' the type byte. The text starts at Mid position +5, which is byte ctr + iCtr
-                    ' + field1 + 4.
-                    text = Mid(System.Text.Encoding.Default.GetString(b), ctr + iCtr + field1 + 5, field0)
+                    ' + phoneLen + 4.
+                    text = Mid(System.Text.Encoding.Default.GetString(b), ctr + iCtr + phoneLen + 5, msgLen)
                     ' The type byte directly follows the text. GetMsgType turns 2, 3 and 33 into
                     ' labels and anything else into Unknown.
-                    MsgType = b(ctr + iCtr + field1 + 4 + field0)
+                    MsgType = b(ctr + iCtr + phoneLen + 4 + msgLen)
 
                     ' The 4 bytes after the phone number form a big-endian seconds count: bytes 01
                     ' 02 03 04 give 16909060. bIOS6 is False on this path, so UnixToTime counts
                     ' from 1970-01-01.
-                    FILETIME = b(ctr + iCtr + field1)
-                    FILETIME = FILETIME << 8 Or b(ctr + iCtr + field1 + 1)
-                    FILETIME = FILETIME << 8 Or b(ctr + iCtr + field1 + 2)
-                    FILETIME = FILETIME << 8 Or b(ctr + iCtr + field1 + 3)
-                    MsgDate = UnixToTime(FILETIME)
+                    timestamp = b(ctr + iCtr + phoneLen)
+                    timestamp = timestamp << 8 Or b(ctr + iCtr + phoneLen + 1)
+                    timestamp = timestamp << 8 Or b(ctr + iCtr + phoneLen + 2)
+                    timestamp = timestamp << 8 Or b(ctr + iCtr + phoneLen + 3)
+                    MsgDate = UnixToTime(timestamp)
 
                     'Looping in the recovered list to find out whether there is already a record with the same text; if so, bDuplicate boolean set to TRUE
                     For j = 0 To lvDeleted.Items.Count - 1
@@ -437,7 +436,7 @@ Public Class frmRecover
                         ' itemIndex counts only the rows actually added, so the # column runs 1,
                         ' 2, 3 without gaps.
                         Item = lvDeleted.Items.Add(CStr(itemIndex))
-                        Item.SubItems.Add(Phnumber_OK)
+                        Item.SubItems.Add(phoneNumber)
                         Item.SubItems.Add(GetMsgType(MsgType))
                         Item.SubItems.Add(MsgDate.ToString())
                         Item.SubItems.Add(text)
@@ -860,10 +859,10 @@ Last:
             Dim bMatch As Boolean
             Dim errors As Integer
             Dim index As Integer
-            Dim field0 As Integer
+            Dim msgLen As Integer
             Dim diff As Integer
             Dim MsgDate As Date
-            Dim FILETIME As Long
+            Dim timestamp As Long
             Dim parseGUID As Guid
             Dim parseAccountGUID As Guid
             Dim j As Integer
@@ -880,7 +879,7 @@ Last:
                 If index + 20 >= fileLen Then
                     Exit For
                 End If
-                field0 = 0
+                msgLen = 0
                 bMatch = False
                 diff = 0
                 errors = 0
@@ -891,7 +890,7 @@ Last:
                     ' one-byte length field the 8 sits at +2; diff records where the header
                     ' continues.
                     If b(index + 0) = 85 And b(index + 2) = 8 Then
-                        field0 = GetMsgLengthFromHex(b(index + 1))
+                        msgLen = GetMsgLengthFromHex(b(index + 1))
                         diff = 2
                         bMatch = True
                     ElseIf b(index + 0) = 85 And b(index + 3) = 8 Then
@@ -900,11 +899,11 @@ Last:
                             ' For a two-byte text length, a first byte of 129, 130 or 131 adds 64,
                             ' 128 or 256 to the value decoded from the second byte. 130 then 23
                             ' gives 128 + 5 = 133.
-                            field0 = 64 + GetMsgLengthFromHex(b(index + 2)) 'Message length field
+                            msgLen = 64 + GetMsgLengthFromHex(b(index + 2)) 'Message length field
                         ElseIf (b(index + 1) = 130) Then
-                            field0 = 128 + GetMsgLengthFromHex(b(index + 2)) 'Message length field
+                            msgLen = 128 + GetMsgLengthFromHex(b(index + 2)) 'Message length field
                         ElseIf (b(index + 1) = 131) Then
-                            field0 = 256 + GetMsgLengthFromHex(b(index + 2)) 'Message length field
+                            msgLen = 256 + GetMsgLengthFromHex(b(index + 2)) 'Message length field
                         End If
                         diff = 3
                         bMatch = True
@@ -918,7 +917,7 @@ Last:
                     ' The GUID is always read as 36 characters, the length of its hyphenated text
                     ' form, which Guid.TryParse checks below.
                     records(numFound).guid_len = 36
-                    records(numFound).text_len = field0
+                    records(numFound).text_len = msgLen
                     records(numFound).replace_len = 0
                     ' From here on, each header byte describes one column in table order, and diff
                     ' moves one byte per column. A 0 byte means the column has no body bytes.
@@ -1110,11 +1109,11 @@ Last:
                     diff = diff + (records(numFound)._error_len)
                     ' The date is a 4-byte big-endian seconds count. bIOS6 is True on this path,
                     ' so UnixToTime counts it from 2001-01-01.
-                    FILETIME = b(index + diff)
-                    FILETIME = FILETIME << 8 Or b(index + diff + 1)
-                    FILETIME = FILETIME << 8 Or b(index + diff + 2)
-                    FILETIME = FILETIME << 8 Or b(index + diff + 3)
-                    MsgDate = UnixToTime(FILETIME)
+                    timestamp = b(index + diff)
+                    timestamp = timestamp << 8 Or b(index + diff + 1)
+                    timestamp = timestamp << 8 Or b(index + diff + 2)
+                    timestamp = timestamp << 8 Or b(index + diff + 3)
+                    MsgDate = UnixToTime(timestamp)
                     ' Only dates strictly before today are kept. Today or a later date is shown as
                     ' "-".
                     If Date.Compare(Date.Today, MsgDate.Date) > 0 Then
@@ -1217,15 +1216,13 @@ Last:
             bwDeleted.ReportProgress(0, "Recovering deleted SMS information...")
             Dim index As Integer
             Dim numFound As Integer = 0
-            Dim field0 As Integer
-            Dim field1 As Integer
             Dim bMatch As Boolean
             Dim diff As Integer
             Dim errors As Integer
             Dim MsgDate As Date
-            Dim FILETIME As Long
+            Dim timestamp As Long
             Dim j As Integer
-            Dim PhoneNumber As Integer
+            Dim afterLengthField As Integer
             Dim bDuplicate As Boolean = False
             Dim itemIndex As Integer = 1
             Dim progstep As Integer = CInt(fileLen / 100)
@@ -1240,37 +1237,35 @@ Last:
                 If index + 20 >= fileLen Then
                     Exit For
                 End If
-                field0 = 0
-                field1 = 0
                 bMatch = False
                 diff = 0
                 errors = 0
-                PhoneNumber = 0
-                Dim guid_len As Integer = 0
+                afterLengthField = 0
+                Dim msgLen As Integer = 0
                 Dim text As String = ""
                 If b(index + 0) = 85 And b(index + 2) = 8 Then
-                    guid_len = GetMsgLengthFromHex(b(index + 1))
-                    PhoneNumber = 2
+                    msgLen = GetMsgLengthFromHex(b(index + 1))
+                    afterLengthField = 2
                     bMatch = True
                 ElseIf b(index + 0) = 85 And b(index + 3) = 8 Then
                     'Message length field might have 2 upper bytes in greater than 128 chars SMS
                     If (b(index + 1) = 129) Then
-                        guid_len = 64 + GetMsgLengthFromHex(b(index + 2)) 'Message length field
+                        msgLen = 64 + GetMsgLengthFromHex(b(index + 2)) 'Message length field
                     ElseIf (b(index + 1) = 130) Then
-                        guid_len = 128 + GetMsgLengthFromHex(b(index + 2)) 'Message length field
+                        msgLen = 128 + GetMsgLengthFromHex(b(index + 2)) 'Message length field
                     ElseIf (b(index + 1) = 131) Then
-                        guid_len = 256 + GetMsgLengthFromHex(b(index + 2)) 'Message length field
+                        msgLen = 256 + GetMsgLengthFromHex(b(index + 2)) 'Message length field
                     End If
-                    PhoneNumber = 3
+                    afterLengthField = 3
                     bMatch = True
                 End If
                 If bMatch Then
                     numFound = numFound + 1
                     ReDim Preserve records(numFound)
                     records(numFound).guid_len = 36
-                    records(numFound).text_len = guid_len
+                    records(numFound).text_len = msgLen
                     records(numFound).replace_len = 0
-                    diff = diff + PhoneNumber + 1
+                    diff = diff + afterLengthField + 1
                     If b(index + diff) <> 0 Then
                         records(numFound).service_center_len = GetMsgLengthFromHex(b(index + diff))
                     Else
@@ -1430,11 +1425,11 @@ Last:
                             diff = diff + (records(numFound).account_guid_len)
                         End If
                         diff = diff + (records(numFound)._error_len)
-                        FILETIME = b(index + diff)
-                        FILETIME = FILETIME << 8 Or b(index + diff + 1)
-                        FILETIME = FILETIME << 8 Or b(index + diff + 2)
-                        FILETIME = FILETIME << 8 Or b(index + diff + 3)
-                        MsgDate = UnixToTime(FILETIME)
+                        timestamp = b(index + diff)
+                        timestamp = timestamp << 8 Or b(index + diff + 1)
+                        timestamp = timestamp << 8 Or b(index + diff + 2)
+                        timestamp = timestamp << 8 Or b(index + diff + 3)
+                        MsgDate = UnixToTime(timestamp)
                         If Date.Compare(Date.Today, MsgDate.Date) > 0 Then
                             records(numFound)._date = CStr(MsgDate)
                         Else
