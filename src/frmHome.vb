@@ -107,10 +107,10 @@ Public Class frmHome
             End If
 
             Dim bBackupFound As Boolean = False
-            For Each onlydir As FileInfo In dir.EnumerateFiles
+            For Each file As FileInfo In dir.EnumerateFiles
                ' The file name is lower-cased before comparing, so SMS_FILENAME must be lower
                ' case. Zero-length files are not counted.
-               If onlydir.Name.ToLower = My.Resources.SMS_FILENAME AndAlso onlydir.Length > 0 Then
+               If file.Name.ToLower = My.Resources.SMS_FILENAME AndAlso file.Length > 0 Then
                   bBackupFound = True
                   idx += 1
                   Dim lvItem As ListViewItem = tempLV.Items.Add(idx.ToString)

@@ -51,8 +51,8 @@ Public Class frmRecover
     ''' Set in bwLive_RunWorkerCompleted and read by bwCompare and bwMerge, so those must not start
     ''' before the live load completes.
     ''' </summary>
-    Dim myGlobalList As ListView 'to cache the live message listview to use it in compare and merge
-    Dim dy As TimeSpan
+    Dim liveListCache As ListView 'to cache the live message listview to use it in compare and merge
+    Dim elapsed As TimeSpan
     ''' <summary>
     ''' Filled by bwContacts; it always ends with one default entry.
     ''' </summary>
@@ -779,13 +779,13 @@ Last:
     ''' </summary>
     Public Function ExportToCSV(ByVal filename As String, ByVal lv As ListView) As Boolean
         Try
-            Dim fso As New IO.StreamWriter(filename)
+            Dim writer As New IO.StreamWriter(filename)
             Dim X, Y As Integer
 
             For X = 0 To lv.Columns.Count - 1
-                fso.Write("""" & lv.Columns(X).Text.Replace("""", """""") & """,")
+                writer.Write("""" & lv.Columns(X).Text.Replace("""", """""") & """,")
             Next
-            fso.WriteLine()
+            writer.WriteLine()
 
             For X = 0 To lv.Items.Count - 1
                 For Y = 0 To lv.Columns.Count - 1
@@ -793,17 +793,17 @@ Last:
                         If Not IsNothing(lv.Items(X).Tag) AndAlso lv.Items(X).SubItems(Y).Text <> " - " Then
                             ' Number "Home" with Tag "+15550100" is written as "Home
                             ' (+15550100)". A Number of " - ", or one with no Tag, is written alone.
-                            fso.Write("""" & (lv.Items(X).SubItems(Y).Text + " (" + lv.Items(X).Tag.ToString() + ")").Replace("""", """""") & """,")
+                            writer.Write("""" & (lv.Items(X).SubItems(Y).Text + " (" + lv.Items(X).Tag.ToString() + ")").Replace("""", """""") & """,")
                         Else
-                            fso.Write("""" & lv.Items(X).SubItems(Y).Text.Replace("""", """""") & """,")
+                            writer.Write("""" & lv.Items(X).SubItems(Y).Text.Replace("""", """""") & """,")
                         End If
                     Else
-                        fso.Write("""" & lv.Items(X).SubItems(Y).Text.Replace("""", """""") & """,")
+                        writer.Write("""" & lv.Items(X).SubItems(Y).Text.Replace("""", """""") & """,")
                     End If
                 Next
-                fso.WriteLine()
+                writer.WriteLine()
             Next
-            fso.Close()
+            writer.Close()
         Catch ex As Exception
             Return False
         End Try
@@ -817,29 +817,29 @@ Last:
     ''' </summary>
     Public Function ExportToTXT(ByVal filename As String, ByVal lv As ListView) As Boolean
         Try
-            Dim fso As New IO.StreamWriter(filename)
+            Dim writer As New IO.StreamWriter(filename)
             Dim X, Y As Integer
 
             For X = 0 To lv.Columns.Count - 1
-                fso.Write(lv.Columns(X).Text & vbTab)
+                writer.Write(lv.Columns(X).Text & vbTab)
             Next
-            fso.WriteLine()
+            writer.WriteLine()
 
             For X = 0 To lv.Items.Count - 1
                 For Y = 0 To lv.Columns.Count - 1
                     If Y = COL_NAME Then
                         If Not IsNothing(lv.Items(X).Tag) AndAlso lv.Items(X).SubItems(Y).Text <> " - " Then
-                            fso.Write(lv.Items(X).SubItems(Y).Text & " (" + lv.Items(X).Tag.ToString() & ")" & vbTab)
+                            writer.Write(lv.Items(X).SubItems(Y).Text & " (" + lv.Items(X).Tag.ToString() & ")" & vbTab)
                         Else
-                            fso.Write(lv.Items(X).SubItems(Y).Text & vbTab)
+                            writer.Write(lv.Items(X).SubItems(Y).Text & vbTab)
                         End If
                     Else
-                        fso.Write(lv.Items(X).SubItems(Y).Text & vbTab)
+                        writer.Write(lv.Items(X).SubItems(Y).Text & vbTab)
                     End If
                 Next
-                fso.WriteLine()
+                writer.WriteLine()
             Next
-            fso.Close()
+            writer.Close()
         Catch ex As Exception
             Return False
         End Try
@@ -1961,8 +1961,8 @@ Last:
             ElseIf e.Error IsNot Nothing Then
                 lblStatus.Text = "Error: " & e.Error.Message
             Else
-                ' myGlobalList keeps the worker's own list for bwCompare and bwMerge.
-                myGlobalList = TryCast(e.Result, ListView)
+                ' liveListCache keeps the worker's own list for bwCompare and bwMerge.
+                liveListCache = TryCast(e.Result, ListView)
                 Me.Cursor = Cursors.WaitCursor
                 lvLive.BeginUpdate()
                 lvLive.Items.Clear()
@@ -2029,19 +2029,19 @@ Last:
             lblDelPercent.Text = "Processing the messages...this may take a few minutes"
             lblDelPercent.Refresh()
             Me.Cursor = Cursors.WaitCursor
-            ' bwCompare compares against myGlobalList, which is set only when bwLive completes.
-            ' DoEvents lets that completion handler run on this thread while waiting. T_Ctr counts
+            ' bwCompare compares against liveListCache, which is set only when bwLive completes.
+            ' DoEvents lets that completion handler run on this thread while waiting. waitedMs counts
             ' milliseconds slept, so the hint shows after 12 waits of 300 ms (3600 ms).
-            Dim T_Ctr As Long = 0
+            Dim waitedMs As Long = 0
             'wait till live thread is busy
             Do While (bwLive.IsBusy)
                 'if live db is huge, go ahead and push more text; else keep that as in
-                If T_Ctr >= 3500 Then
+                If waitedMs >= 3500 Then
                     lblStatus.Text = "Seems your live DB is HUGE...please wait"
                 End If
                 Application.DoEvents()
                 System.Threading.Thread.Sleep(300)
-                T_Ctr += 300
+                waitedMs += 300
             Loop
             'once finished, call the compare background process
             bwCompare.RunWorkerAsync(e.Result)
@@ -2098,7 +2098,7 @@ Last:
 
     'this gets called when the merging is starting
     Private Sub bwMerge_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bwMerge.DoWork
-        e.Result = MergeLiveAndDeleted(CType(e.Argument, ListView), myGlobalList, e.Cancel)
+        e.Result = MergeLiveAndDeleted(CType(e.Argument, ListView), liveListCache, e.Cancel)
     End Sub
     Private Sub bwMerge_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bwMerge.RunWorkerCompleted
         Try
@@ -2146,10 +2146,10 @@ Last:
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
 
-        ' dy is built from times of day and shown without padding, so 1 minute 5.03 seconds
+        ' elapsed is built from times of day and shown without padding, so 1 minute 5.03 seconds
         ' appears as 0:1:5:30.
-        dy = Now.TimeOfDay - stTime.TimeOfDay
-        lblElapsed.Text = "[Elapsed: " & dy.Hours & ":" & dy.Minutes & ":" & dy.Seconds & ":" & dy.Milliseconds & "]"
+        elapsed = Now.TimeOfDay - stTime.TimeOfDay
+        lblElapsed.Text = "[Elapsed: " & elapsed.Hours & ":" & elapsed.Minutes & ":" & elapsed.Seconds & ":" & elapsed.Milliseconds & "]"
 
 
     End Sub
@@ -2439,8 +2439,8 @@ Last:
                     e.Cancel = True
                 End If
                 Dim bFound As Boolean = False
-                For I = 0 To myGlobalList.Items.Count - 1
-                    If (clonedItem.SubItems(COL_MSG).Text = myGlobalList.Items(I).SubItems(COL_MSG).Text) Then
+                For I = 0 To liveListCache.Items.Count - 1
+                    If (clonedItem.SubItems(COL_MSG).Text = liveListCache.Items(I).SubItems(COL_MSG).Text) Then
                         bFound = True
                         Exit For
                     End If
@@ -2460,7 +2460,7 @@ Last:
     ''' </summary>
     Private Sub bwCompare_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bwCompare.RunWorkerCompleted
         Dim totalDeleted As UInteger
-        ' Stops elapsed-time updates; dy keeps its last value for the status text.
+        ' Stops elapsed-time updates; elapsed keeps its last value for the status text.
         Timer1.Enabled = False
 
         Try
@@ -2503,23 +2503,23 @@ Last:
                             ' The largest unit with a non-zero whole part wins. 90 seconds gives
                             ' TotalMinutes 1.5, shown as "1.50 Minutes!".
                             Dim recover_time As String = ""
-                            If (Int(dy.Milliseconds) <> 0) Then
-                                recover_time = FormatNumber(dy.TotalMilliseconds, 2) & " " & "Milliseconds!"
+                            If (Int(elapsed.Milliseconds) <> 0) Then
+                                recover_time = FormatNumber(elapsed.TotalMilliseconds, 2) & " " & "Milliseconds!"
                             End If
-                            If (Int(dy.TotalSeconds) <> 0) Then
-                                recover_time = FormatNumber(dy.TotalSeconds, 2) & " " & "Seconds!"
-                            End If
-
-                            If (Int(dy.TotalMinutes) <> 0) Then
-                                recover_time = FormatNumber(dy.TotalMinutes, 2) & " " & "Minutes!"
+                            If (Int(elapsed.TotalSeconds) <> 0) Then
+                                recover_time = FormatNumber(elapsed.TotalSeconds, 2) & " " & "Seconds!"
                             End If
 
-                            If (Int(dy.TotalHours) <> 0) Then
-                                recover_time = FormatNumber(dy.TotalHours, 2) & " " & "Hours!"
+                            If (Int(elapsed.TotalMinutes) <> 0) Then
+                                recover_time = FormatNumber(elapsed.TotalMinutes, 2) & " " & "Minutes!"
                             End If
 
-                            If (Int(dy.TotalDays) <> 0) Then
-                                recover_time = FormatNumber(dy.TotalDays, 2) & " " & "Days!"
+                            If (Int(elapsed.TotalHours) <> 0) Then
+                                recover_time = FormatNumber(elapsed.TotalHours, 2) & " " & "Hours!"
+                            End If
+
+                            If (Int(elapsed.TotalDays) <> 0) Then
+                                recover_time = FormatNumber(elapsed.TotalDays, 2) & " " & "Days!"
                             End If
                             lblStatus.Text = "Recovered " & lvDeleted.Items.Count & " messages in approx. " & recover_time
                         End If
