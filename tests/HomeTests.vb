@@ -18,7 +18,7 @@ Public Class HomeTests
     End Function
 
     <Fact>
-    Public Sub StartJob_OpensWithTrialTitleAndListsABackupWithItsDeviceName()
+    Public Sub Start_OpensWithTrialTitleAndListsABackupWithItsDeviceName()
         Dim root As String = NewRoot()
         Dim dir As String = NewBackup(root, "dev1", "<key>Device Name</key><string>Test Phone</string>")
         File.WriteAllText(Path.Combine(dir, "sms.db"), "x")
